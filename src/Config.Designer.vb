@@ -24,6 +24,7 @@ Partial Class config
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(config))
         OK_Button = New Button()
+        Cancel_Button = New Button()
         Label1 = New Label()
         Label2 = New Label()
         hsapicodebox = New TextBox()
@@ -46,6 +47,16 @@ Partial Class config
         OK_Button.Size = New Size(241, 57)
         OK_Button.TabIndex = 0
         OK_Button.Text = "Save"
+        ' 
+        ' Cancel_Button
+        ' 
+        Cancel_Button.Anchor = AnchorStyles.None
+        Cancel_Button.Location = New Point(426, 747)
+        Cancel_Button.Margin = New Padding(6, 7, 6, 7)
+        Cancel_Button.Name = "Cancel_Button"
+        Cancel_Button.Size = New Size(241, 57)
+        Cancel_Button.TabIndex = 12
+        Cancel_Button.Text = "Cancel"
         ' 
         ' Label1
         ' 
@@ -155,10 +166,12 @@ Partial Class config
         ' 
         AcceptButton = OK_Button
         AutoScaleDimensions = New SizeF(13F, 32F)
+        CancelButton = Cancel_Button
         AutoScaleMode = AutoScaleMode.Font
         ClientSize = New Size(943, 820)
         Controls.Add(chkfloat)
         Controls.Add(OK_Button)
+        Controls.Add(Cancel_Button)
         Controls.Add(Label3)
         Controls.Add(chkmode)
         Controls.Add(chkidle)

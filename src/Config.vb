@@ -10,7 +10,7 @@ Public Class config
         Save()
     End Sub
 
-    Private Sub Cancel_Button_Click(sender As Object, e As EventArgs)
+    Private Sub Cancel_Button_Click(sender As Object, e As EventArgs) Handles Cancel_Button.Click
         Me.DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub
