@@ -30,6 +30,8 @@ Public Class widget
         ' screen, for example x = 2500 on a 1920-wide screen keeps the centered start.
         If My.Settings.appx <> 0 Or My.Settings.appy <> 0 Then
             If Screen.PrimaryScreen.Bounds.Width > My.Settings.appx And Screen.PrimaryScreen.Bounds.Height > My.Settings.appy Then
+                ' Manual, so that the centred start position is not applied after Load.
+                Me.StartPosition = FormStartPosition.Manual
                 Me.Location = New Point(My.Settings.appx, My.Settings.appy)
             End If
         End If
