@@ -66,7 +66,7 @@ Public Class config
     End Sub
 
     Async Sub Save()
-        Dim url = "https://www.sybetec.com/api/chrome.php?v=2&code=" & hsapicodebox.Text
+        Dim url = My.Settings.hsapiurl & "?v=2&code=" & hsapicodebox.Text
         ' The float choice is stored before the code is checked, so it applies whatever the reply.
         If chkfloat.Checked = True Then
             My.Settings.hsfloat = 1

@@ -405,7 +405,7 @@ Public Class widget
 
             ' The nocache timestamp makes every request URL different, so no cached response is
             ' reused.
-            url = "https://www.sybetec.com/api/chrome.php?v=2&client=win&code=" & My.Settings.hsapicode & "&shownotify=" & My.Settings.hsnotify & "&keepalive=" & My.Settings.hskeepalive & "&idle=" & idle & "&nocache=" & DateTimeOffset.UtcNow.ToUnixTimeMilliseconds()
+            url = My.Settings.hsapiurl & "?v=2&client=win&code=" & My.Settings.hsapicode & "&shownotify=" & My.Settings.hsnotify & "&keepalive=" & My.Settings.hskeepalive & "&idle=" & idle & "&nocache=" & DateTimeOffset.UtcNow.ToUnixTimeMilliseconds()
 
             Try
 

@@ -151,6 +151,18 @@ Namespace My
                 Me("hsfloat") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.sybetec.com/api/chrome.php")>  _
+        Public Property hsapiurl() As String
+            Get
+                Return CType(Me("hsapiurl"),String)
+            End Get
+            Set
+                Me("hsapiurl") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
