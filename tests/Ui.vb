@@ -9,6 +9,7 @@ Module Ui
     Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)()
     Public ReadOnly ServiceLog As New IO.StringWriter()
     Public ReadOnly ServiceUrl As String = StartService()
+    Private ReadOnly UiThread As Thread = StartUiThread()
 
     Private Function StartService() As String
         Dim data = IO.Path.GetTempFileName()
@@ -20,6 +21,20 @@ Module Ui
         probe.Stop()
         Dim log = IO.TextWriter.Synchronized(ServiceLog)
         Call New Thread(Sub() StatsService.StatsService.Serve(port, data, log)) With {.IsBackground = True}.Start()
+        ' Waits until it listens, so that the first refresh does not find it closed.
+        Do
+            Try
+                Using New Net.Sockets.TcpClient("127.0.0.1", port)
+                End Using
+                Exit Do
+            Catch ex As Net.Sockets.SocketException
+                Thread.Sleep(20)
+            End Try
+        Loop
+        Return "http://127.0.0.1:" & port & "/api/chrome.php"
+    End Function
+
+    Private Function StartUiThread() As Thread
         Dim ui As New Thread(Sub()
                                  For Each job In Work.GetConsumingEnumerable()
                                      job()
@@ -27,7 +42,7 @@ Module Ui
                              End Sub) With {.IsBackground = True}
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
-        Return "http://127.0.0.1:" & port & "/api/chrome.php"
+        Return ui
     End Function
 
     ''' <summary>
@@ -36,22 +51,22 @@ Module Ui
     ''' </summary>
     Sub Run(body As Action)
         Dim failure As Exception = Nothing
-        Using done As New ManualResetEventSlim()
-            Work.Add(Sub()
-                         Try
-                             My.Settings.Reset()
-                             My.Settings.hsapiurl = ServiceUrl
-                             body()
-                         Catch ex As Exception
-                             failure = ex
-                         Finally
-                             DisposeWidget()
-                             My.Forms.config = Nothing
-                         End Try
-                         done.Set()
-                     End Sub)
-            done.Wait()
-        End Using
+        Dim done As New ManualResetEventSlim()
+        Work.Add(Sub()
+                     Try
+                         My.Settings.Reset()
+                         My.Settings.hsapiurl = ServiceUrl
+                         body()
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         DisposeWidget()
+                         My.Forms.config = Nothing
+                     End Try
+                     done.Set()
+                 End Sub)
+        ' A dialog that a broken job leaves open would block the thread for good.
+        If Not done.Wait(60000) Then Throw New TimeoutException("The test's forms did not close.")
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
