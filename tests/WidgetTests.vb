@@ -1,15 +1,22 @@
 Imports System.Reflection
 
 Public Class WidgetTests
-    Private Shared Function Started() As ElteZa.widget
-        Dim asked = False
+    ''' <summary>
+    ''' Whether act opens the settings dialog, which is then closed.
+    ''' </summary>
+    Private Shared Function OpensTheSettingsDialog(act As Action) As Boolean
+        Dim opened = False
         WhenOpen("ElteZa Configuration", Sub(f)
-                                             asked = True
+                                             opened = True
                                              f.Close()
                                          End Sub)
+        act()
+        Return Until(Function() opened)
+    End Function
+
+    Private Shared Function Started() As ElteZa.widget
         Dim w = My.Forms.widget
-        w.Show()
-        Assert.True(Until(Function() asked), "with no code the settings dialog opens at once")
+        Assert.True(OpensTheSettingsDialog(AddressOf w.Show), "with no code the settings dialog opens at once")
         Return w
     End Function
 
@@ -54,14 +61,10 @@ Public Class WidgetTests
     Sub AShortClickWithNoCodeOpensTheSettingsDialog()
         Run(Sub()
                 Dim w = My.Forms.widget
-                Dim opened = False
-                WhenOpen("ElteZa Configuration", Sub(f)
-                                                     opened = True
-                                                     f.Close()
-                                                 End Sub)
-                w.widget_MouseDown(w, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
-                w.widget_MouseUp(w, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
-                Assert.True(opened)
+                Assert.True(OpensTheSettingsDialog(Sub()
+                                                       w.widget_MouseDown(w, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+                                                       w.widget_MouseUp(w, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+                                                   End Sub))
             End Sub)
     End Sub
 
