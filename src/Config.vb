@@ -5,7 +5,7 @@ Public Class config
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         ' Stays disabled while the request is in flight so that a second click cannot start
-        ' another save. Both outcomes below enable it again.
+        ' another save. Every outcome below enables it again.
         OK_Button.Enabled = False
         Save()
     End Sub
@@ -73,53 +73,60 @@ Public Class config
         Else
             My.Settings.hsfloat = 0
         End If
-        Using client As HttpClient = New HttpClient()
-            Using response As HttpResponseMessage = Await client.GetAsync(url)
-                Using content As HttpContent = response.Content
-                    Dim result = Await content.ReadAsStringAsync()
-                    Try
-                        ' The reply is accepted whenever it parses as Online, whatever the HTTP
-                        ' status. The code and the other choices are stored only after that.
-                        Dim jsonobj = JsonConvert.DeserializeObject(Of Online)(result)
-                        My.Settings.hsapicode = hsapicodebox.Text
-                        If chknotify.Checked = True Then
-                            chknotify.Checked = True
-                            My.Settings.hsnotify = 1
-                        Else
-                            My.Settings.hsnotify = 0
-                        End If
-                        If chkplay.Checked = True Then
-                            My.Settings.hsplay = 1
-                        Else
-                            My.Settings.hsplay = 0
-                        End If
-                        If chkidle.Checked = True Then
-                            My.Settings.hskeepalive = 1
-                        Else
-                            My.Settings.hskeepalive = 0
-                        End If
-                        If chkmute.Checked = True Then
-                            My.Settings.hsmute = 1
-                        Else
-                            My.Settings.hsmute = 0
-                        End If
-                        My.Settings.hsmode = chkmode.SelectedIndex
-                        Me.DialogResult = DialogResult.OK
-                        Me.Close()
-                        OK_Button.Enabled = True
-                        My.Settings.Save()
-                        widget.refreshData()
-                    Catch
-                        ' Shows the raw reply. Of the new choices, only the float flag gets saved
-                        ' on this path.
-                        MsgBox(result, vbApplicationModal, "Error")
-                        OK_Button.Enabled = True
-                        My.Settings.Save()
-                    End Try
+        Try
+            Using client As HttpClient = New HttpClient()
+                Using response As HttpResponseMessage = Await client.GetAsync(url)
+                    Using content As HttpContent = response.Content
+                        Dim result = Await content.ReadAsStringAsync()
+                        Try
+                            ' The reply is accepted whenever it parses as Online, whatever the HTTP
+                            ' status. The code and the other choices are stored only after that.
+                            Dim jsonobj = JsonConvert.DeserializeObject(Of Online)(result)
+                            My.Settings.hsapicode = hsapicodebox.Text
+                            If chknotify.Checked = True Then
+                                chknotify.Checked = True
+                                My.Settings.hsnotify = 1
+                            Else
+                                My.Settings.hsnotify = 0
+                            End If
+                            If chkplay.Checked = True Then
+                                My.Settings.hsplay = 1
+                            Else
+                                My.Settings.hsplay = 0
+                            End If
+                            If chkidle.Checked = True Then
+                                My.Settings.hskeepalive = 1
+                            Else
+                                My.Settings.hskeepalive = 0
+                            End If
+                            If chkmute.Checked = True Then
+                                My.Settings.hsmute = 1
+                            Else
+                                My.Settings.hsmute = 0
+                            End If
+                            My.Settings.hsmode = chkmode.SelectedIndex
+                            Me.DialogResult = DialogResult.OK
+                            Me.Close()
+                            OK_Button.Enabled = True
+                            My.Settings.Save()
+                            widget.refreshData()
+                        Catch
+                            ' Shows the raw reply. Of the new choices, only the float flag gets saved
+                            ' on this path.
+                            MsgBox(result, vbApplicationModal, "Error")
+                            OK_Button.Enabled = True
+                            My.Settings.Save()
+                        End Try
+                    End Using
                 End Using
             End Using
-        End Using
-        ' Runs after both outcomes, so the widget always follows the float choice.
+        Catch ex As Exception
+            ' No reply came (no network, or the host cannot be reached): shown like a bad reply.
+            MsgBox(ex.Message, vbApplicationModal, "Error")
+            OK_Button.Enabled = True
+            My.Settings.Save()
+        End Try
+        ' Runs after every outcome, so the widget always follows the float choice.
         If My.Settings.hsfloat = 1 Then
             widget.Show()
         Else

@@ -41,6 +41,18 @@ Public Class ConfigTests
                 Answer("", Sub(c) c.OK_Button.PerformClick())
                 Assert.Equal("Invalid API code", shown)
                 Assert.Equal(" 1 1 1 1 0 0", Choices())
+
+                ' With no service to answer, the failure shows and Save can be pressed again.
+                My.Settings.hsapiurl = "http://127.0.0.1:1/api/chrome.php"
+                shown = Nothing
+                WhenOpen("Error", Sub(box)
+                                      shown = "shown"
+                                      box.Close()
+                                      WhenOpen("ElteZa Configuration", Sub(f) f.Close())
+                                  End Sub)
+                Answer("counts", Sub(c) c.OK_Button.PerformClick())
+                Assert.NotNull(shown)
+                Assert.True(My.Forms.config.OK_Button.Enabled)
             End Sub)
     End Sub
 
