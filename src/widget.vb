@@ -4,7 +4,7 @@ Imports System.Runtime.InteropServices
 Imports Microsoft.Win32
 
 Public Class widget
-    Private Declare Function GetTickCount Lib "kernel32" () As Long
+    Private Declare Function GetTickCount Lib "kernel32" () As UInteger
     Public MoveForm, MovedForm As Boolean
     Public widget_MousePosition, oldPos As Point
     Public Mili As Long
@@ -394,8 +394,8 @@ Public Class widget
 
             ' Counts as active only if there was input within the last 50 s, a little more than
             ' one 45 s tick. Example: tick count 1,000,000 and dwTime 970,000 give 30,000 ms, so
-            ' idle = 0.
-            If GetLastInputInfo(objLastInput) AndAlso CInt(GetTickCount() - objLastInput.dwTime) < 50000 Then
+            ' idle = 0. Both are 32-bit counts that wrap, so the difference is taken modulo 2^32.
+            If GetLastInputInfo(objLastInput) AndAlso ((GetTickCount() - objLastInput.dwTime) And &HFFFFFFFFL) < 50000 Then
                 idle = 0
             End If
             ' A locked session is always reported as idle, whatever the last input time was.

@@ -21,10 +21,10 @@ __attribute__((constructor)) static void on_load(void)
     loaded = monotonic_ms();
 }
 
-/* Milliseconds since the library was loaded. 64 bits wide, as the caller declares it Long. */
-int64_t GetTickCount(void)
+/* Milliseconds since the library was loaded, as a 32-bit count that wraps like the real one. */
+uint32_t GetTickCount(void)
 {
-    return (int64_t)(monotonic_ms() - loaded);
+    return (uint32_t)(monotonic_ms() - loaded);
 }
 
 typedef struct {
@@ -44,6 +44,6 @@ int GetLastInputInfo(LASTINPUTINFO *lii)
         return 0;
     if (!XScreenSaverQueryInfo(display, DefaultRootWindow(display), &info))
         return 0;
-    lii->dwTime = (uint32_t)(GetTickCount() - (int64_t)info.idle);
+    lii->dwTime = GetTickCount() - (uint32_t)info.idle;
     return 1;
 }
