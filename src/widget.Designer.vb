@@ -26,8 +26,8 @@ Partial Class widget
         Dim resources As ComponentModel.ComponentResourceManager = New ComponentModel.ComponentResourceManager(GetType(widget))
         Me.NotifyIcon1 = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.JjToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.NnToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OpenDashboardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CheckForUpdatesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator()
         Me.QuitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -46,21 +46,21 @@ Partial Class widget
         'ContextMenuStrip1
         '
         Me.ContextMenuStrip1.ImageScalingSize = New Drawing.Size(32, 32)
-        Me.ContextMenuStrip1.Items.AddRange(New ToolStripItem() {Me.JjToolStripMenuItem, Me.NnToolStripMenuItem, Me.SettingsToolStripMenuItem, Me.ToolStripMenuItem2, Me.QuitToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New ToolStripItem() {Me.OpenDashboardToolStripMenuItem, Me.CheckForUpdatesToolStripMenuItem, Me.SettingsToolStripMenuItem, Me.ToolStripMenuItem2, Me.QuitToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New Drawing.Size(283, 162)
         '
-        'JjToolStripMenuItem
+        'OpenDashboardToolStripMenuItem
         '
-        Me.JjToolStripMenuItem.Name = "JjToolStripMenuItem"
-        Me.JjToolStripMenuItem.Size = New Drawing.Size(282, 38)
-        Me.JjToolStripMenuItem.Text = "Open Dashboard"
+        Me.OpenDashboardToolStripMenuItem.Name = "OpenDashboardToolStripMenuItem"
+        Me.OpenDashboardToolStripMenuItem.Size = New Drawing.Size(282, 38)
+        Me.OpenDashboardToolStripMenuItem.Text = "Open Dashboard"
         '
-        'NnToolStripMenuItem
+        'CheckForUpdatesToolStripMenuItem
         '
-        Me.NnToolStripMenuItem.Name = "NnToolStripMenuItem"
-        Me.NnToolStripMenuItem.Size = New Drawing.Size(282, 38)
-        Me.NnToolStripMenuItem.Text = "Check for updates"
+        Me.CheckForUpdatesToolStripMenuItem.Name = "CheckForUpdatesToolStripMenuItem"
+        Me.CheckForUpdatesToolStripMenuItem.Size = New Drawing.Size(282, 38)
+        Me.CheckForUpdatesToolStripMenuItem.Text = "Check for updates"
         '
         'SettingsToolStripMenuItem
         '
@@ -122,8 +122,8 @@ Partial Class widget
     End Sub
     Friend WithEvents NotifyIcon1 As NotifyIcon
     Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
-    Friend WithEvents JjToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents NnToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OpenDashboardToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CheckForUpdatesToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents Label1 As Label
     Friend WithEvents SettingsToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem2 As ToolStripSeparator

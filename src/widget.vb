@@ -114,7 +114,7 @@ Public Class widget
             MovedForm = False
         End If
     End Sub
-    Private Sub JjToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles JjToolStripMenuItem.Click
+    Private Sub OpenDashboardToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenDashboardToolStripMenuItem.Click
         If My.Settings.hsapicode = "" Then
             Try
                 config.ShowDialog()
@@ -147,7 +147,7 @@ Public Class widget
         End Try
     End Sub
 
-    Private Sub NnToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NnToolStripMenuItem.Click
+    Private Sub CheckForUpdatesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
         Dim stinfo As New ProcessStartInfo
         stinfo.UseShellExecute = True
         stinfo.FileName = "https://www.sybetec.com/plugin/?type=win&v=1.0"
