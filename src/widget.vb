@@ -389,7 +389,7 @@ Public Class widget
             Dim idle = 1
             ' cbSize must hold the structure size before GetLastInputInfo is called; without it
             ' the call returns False and idle stays 1.
-            Dim objLastInput As Object = New LASTINPUTINFO()
+            Dim objLastInput As New LASTINPUTINFO()
             objLastInput.cbSize = Marshal.SizeOf(objLastInput)
 
             ' Counts as active only if there was input within the last 50 s, a little more than
